@@ -1,0 +1,62 @@
+Imports MILENEX.Libraries.Configuration
+
+Public Class DataProc
+
+    Private sAddress As String
+    Private sLogin As String
+    Private sPassword As String
+    Private sGUID As String
+    Public Function GetData() As Xml.XmlDocument
+
+        Dim objConfigProc As New MILENEX.Libraries.Configuration.ConfigProc
+        Dim objCurrentSettings As New MILENEX.Libraries.Configuration.CurrentSettings
+        objCurrentSettings = objConfigProc.GetSettings
+
+        Dim sResponse As String
+        sResponse = GetResponse(objCurrentSettings)
+
+        GetData = Nothing
+        If sResponse.StartsWith("Failed") Then
+            Exit Function
+        End If
+
+        Dim XmlDocument As New Xml.XmlDocument
+        XmlDocument.LoadXml(sResponse)
+        GetData = XmlDocument
+
+    End Function
+
+    Private Function GetResponse(ByVal currentSettings As CurrentSettings) As String
+
+        sAddress = currentSettings.Address
+        sLogin = currentSettings.Login
+        sPassword = currentSettings.Password
+        sGUID = currentSettings.GUID
+
+        Dim sUrl As String = sAddress & "job_index.asp?LG=" & sLogin & "&PW=" & sPassword & "&SessionID=" & sGUID
+
+        Dim sKey As String
+        Try
+
+            Dim objConnect As System.Net.HttpWebRequest
+            Dim objData As System.Net.HttpWebResponse
+            Dim objStrmReader As System.IO.StreamReader
+
+            objConnect = System.Net.WebRequest.Create(sUrl)
+            objData = objConnect.GetResponse
+            objStrmReader = New System.IO.StreamReader(objData.GetResponseStream)
+            sKey = objStrmReader.ReadToEnd
+
+            objConnect = Nothing
+            objData = Nothing
+            objStrmReader.Close()
+
+        Catch ex As Exception
+            sKey = "Failed: " & ex.Message.ToString
+        End Try
+
+        Return sKey
+
+    End Function
+
+End Class
