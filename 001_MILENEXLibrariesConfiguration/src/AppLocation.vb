@@ -28,7 +28,7 @@ Public Class AppLocation
 	''' store and retrieve settings from.
 	''' </summary>
 	Public Sub New()
-		exeFile = exeFile.Remove(0, 8)
+		exeFile = New Uri(exeFile).LocalPath
 		fi = New System.IO.FileInfo(exeFile)
 		ePath = fi.FullName.Replace(fi.Name, "")
 		ePath = ePath.Remove(ePath.Length - 1, 1)
