@@ -16,7 +16,7 @@ Public MustInherit Class SettingsFile
         File.Delete(ConfigPath)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         File.Delete(ConfigPath)
     End Sub
 

@@ -201,6 +201,7 @@ Public Class BusinessProc
             Dim webResp As HttpWebResponse = webReq.GetResponse
             Dim readResp As StreamReader = New StreamReader(webResp.GetResponseStream)
             Dim respText As String = readResp.ReadToEnd
+            readResp.Close()
             webReq = Nothing
             webResp = Nothing
             Return respText
