@@ -12,7 +12,7 @@ Module TranscriptionServer
 
     Private folder As String
     Private account As XmlElement
-    Private retrieved As New List(Of String)
+    Private retrieved As New HashSet(Of String)
 
     Sub Main(ByVal args As String())
         folder = args(1)
@@ -43,9 +43,8 @@ Module TranscriptionServer
                 ' A document's URL is documents/<job_id>, as Index writes it.
                 If segments.Length > 2 AndAlso segments(segments.Length - 2) = "documents/" Then
                     Dim job As XmlElement = FindJob(Uri.UnescapeDataString(segments(segments.Length - 1)))
-                    If job IsNot Nothing AndAlso File.Exists(Path.Combine(folder, job.GetAttribute("document"))) Then
-                        body = File.ReadAllBytes(Path.Combine(folder, job.GetAttribute("document")))
-                    End If
+                    Dim document As String = If(job Is Nothing, "", Path.Combine(folder, job.GetAttribute("document")))
+                    If File.Exists(document) Then body = File.ReadAllBytes(document)
                 End If
         End Select
 
@@ -89,7 +88,7 @@ Module TranscriptionServer
         If FindJob(jobId) Is Nothing Then
             Return "Failed: unknown job " & jobId
         End If
-        If Not retrieved.Contains(jobId) Then retrieved.Add(jobId)
+        retrieved.Add(jobId)
         Return "OK"
     End Function
 
