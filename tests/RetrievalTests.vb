@@ -33,9 +33,9 @@ Public Class RetrievalTests
         Return "<job job_id=""" & id & """ job_name=""" & name & """ reference=""" & reference & """ dictator=""Lee,Mary"" dictator_first_name=""Mary"" dictator_last_name=""Lee"" open_time=""12/1" & id & "/2026"" document=""" & document & """ />"
     End Function
 
-    ''' <summary>Writes jobs.xml for the account alice/secret/g-1, starts the stub and saves the settings.</summary>
+    ''' <summary>Writes jobs.xml for the account alice/s&amp;cret+1/g-1, starts the stub and saves the settings.</summary>
     Private Sub StartServer(password As String, choices As String(), ParamArray jobs As String())
-        File.WriteAllText(Path.Combine(data, "jobs.xml"), "<account login=""alice"" password=""secret"" guid=""g-1"">" & String.Join("", jobs) & "</account>")
+        File.WriteAllText(Path.Combine(data, "jobs.xml"), "<account login=""alice"" password=""s&amp;cret+1"" guid=""g-1"">" & String.Join("", jobs) & "</account>")
         Dim probe As New TcpListener(IPAddress.Loopback, 0)
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
@@ -52,7 +52,7 @@ Public Class RetrievalTests
 
     <Fact>
     Public Sub CheckForFilesListsEachOpenJob()
-        StartServer("secret", {"Job Name"}, Job("1", "06-1", "Jones_Fred", "a.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"))
+        StartServer("s&cret+1", {"Job Name"}, Job("1", "06-1", "Jones_Fred", "a.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"))
         Dim main As New FileRetriever
         main.Show()
         main.btnCheckForFiles.PerformClick()
@@ -69,7 +69,7 @@ Public Class RetrievalTests
     Public Sub RetrieveFilesDownloadsRenamesAndTellsTheServer()
         File.WriteAllText(Path.Combine(data, "a.txt"), "letter one")
         File.WriteAllText(Path.Combine(data, "b.txt"), "letter two")
-        StartServer("secret", {"Reference", "Job Name"}, Job("1", "06-1", "Jones_Fred", "a.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"))
+        StartServer("s&cret+1", {"Reference", "Job Name"}, Job("1", "06-1", "Jones_Fred", "a.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"))
         Dim main As New FileRetriever
         main.Show()
         main.btnCheckForFiles.PerformClick()
@@ -90,7 +90,7 @@ Public Class RetrievalTests
     <Fact>
     Public Sub AJobThatFailsIsSkippedAndTheServerNotToldWhileTheOthersGoOn()
         File.WriteAllText(Path.Combine(data, "b.txt"), "letter two")
-        StartServer("secret", {"Dictator (FirstLast)"}, Job("1", "06-1", "Jones_Fred", "missing.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"), Job("3", "..\escape", "Smith_Al", "b.txt"))
+        StartServer("s&cret+1", {"Dictator (FirstLast)"}, Job("1", "06-1", "Jones_Fred", "missing.txt"), Job("2", "06-2", "Brown_Ann", "b.txt"), Job("3", "..\escape", "Smith_Al", "b.txt"))
         Dim bp As New BusinessProc
         Dim statuses As New List(Of String)
         AddHandler bp.StatusChange, Sub(text) statuses.Add(text)

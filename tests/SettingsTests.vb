@@ -24,6 +24,7 @@ Public Class SettingsTests
         form.btnApply.PerformClick()
         form.btnCancel.PerformClick()
         Assert.True(File.Exists(ConfigPath))
+        Assert.DoesNotContain("secret", File.ReadAllText(ConfigPath))
 
         form = New Settings
         form.Show()

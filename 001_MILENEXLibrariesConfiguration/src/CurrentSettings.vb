@@ -4,6 +4,8 @@ Imports System.Configuration
 Imports System.Xml.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Collections
+Imports System.Security.Cryptography
+Imports System.Text
 
 ''' <summary>
 ''' Core for holding current login info that
@@ -35,6 +37,26 @@ Public Class CurrentSettings
 		End Get
 		Set(ByVal Value As String)
 			sPassword = Value
+		End Set
+	End Property
+
+	''' <summary>
+	''' Never written as Password; a Password element from an older file is still read.
+	''' </summary>
+	Public Function ShouldSerializePassword() As Boolean
+		Return False
+	End Function
+
+	''' <summary>
+	''' The password as settings.config holds it: encrypted for the current user (DPAPI), in base64.
+	''' </summary>
+	<XmlElement()> Public Property ProtectedPassword() As String
+		Get
+			If sPassword Is Nothing Then Return Nothing
+			Return Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(sPassword), Nothing, DataProtectionScope.CurrentUser))
+		End Get
+		Set(ByVal Value As String)
+			sPassword = Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(Value), Nothing, DataProtectionScope.CurrentUser))
 		End Set
 	End Property
 

@@ -33,7 +33,7 @@ Public Class DataProc
         sPassword = currentSettings.Password
         sGUID = currentSettings.GUID
 
-        Dim sUrl As String = sAddress & "job_index.asp?LG=" & sLogin & "&PW=" & sPassword & "&SessionID=" & sGUID
+        Dim sUrl As String = sAddress & "job_index.asp?LG=" & Net.WebUtility.UrlEncode(sLogin) & "&PW=" & Net.WebUtility.UrlEncode(sPassword) & "&SessionID=" & Net.WebUtility.UrlEncode(sGUID)
 
         Dim sKey As String
         Try
@@ -45,11 +45,14 @@ Public Class DataProc
             objConnect = System.Net.WebRequest.Create(sUrl)
             objData = objConnect.GetResponse
             objStrmReader = New System.IO.StreamReader(objData.GetResponseStream)
-            sKey = objStrmReader.ReadToEnd
+            Try
+                sKey = objStrmReader.ReadToEnd
+            Finally
+                objStrmReader.Close()
+            End Try
 
             objConnect = Nothing
             objData = Nothing
-            objStrmReader.Close()
 
         Catch ex As Exception
             sKey = "Failed: " & ex.Message.ToString

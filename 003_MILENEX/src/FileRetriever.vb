@@ -33,11 +33,13 @@ Partial Public Class FileRetriever
   Private Sub mnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnSettings.Click
     settings = New Settings
     settings.ShowDialog()
+    settings.Dispose()
   End Sub
 
   Private Sub mnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnAbout.Click
     about = New About
     about.ShowDialog()
+    about.Dispose()
   End Sub
 
   Private Sub mnRetrieveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnRetrieveFolder.Click
@@ -60,6 +62,7 @@ Partial Public Class FileRetriever
     ' The URL is read back from the hidden LinkLabel's link data, and Process.Start on a URL
     ' opens it in the default browser.
     psi = New ProcessStartInfo(link.Links.Item(0).LinkData.ToString())
+    link.Dispose()
     Process.Start(psi)
   End Sub
 

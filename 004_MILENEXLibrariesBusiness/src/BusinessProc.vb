@@ -169,12 +169,12 @@ Public Class BusinessProc
         If Not IsInsideFolder(localPath, fqLocalName) Then
             Return "Failed: File name is outside the download directory."
         End If
-        ' The old copy is removed so the existence check below can only see the new download.
-        If File.Exists(fqLocalName) Then
-            File.Delete(fqLocalName)
-        End If
-
         Try
+            ' The old copy is removed so the existence check below can only see the new download.
+            If File.Exists(fqLocalName) Then
+                File.Delete(fqLocalName)
+            End If
+
             Dim webClient As New WebClient()
             webClient.DownloadFile(pathToFile, fqLocalName)
 
@@ -200,8 +200,12 @@ Public Class BusinessProc
             Dim webReq As HttpWebRequest = WebRequest.Create(sURL)
             Dim webResp As HttpWebResponse = webReq.GetResponse
             Dim readResp As StreamReader = New StreamReader(webResp.GetResponseStream)
-            Dim respText As String = readResp.ReadToEnd
-            readResp.Close()
+            Dim respText As String
+            Try
+                respText = readResp.ReadToEnd
+            Finally
+                readResp.Close()
+            End Try
             webReq = Nothing
             webResp = Nothing
             Return respText
