@@ -20,9 +20,9 @@ Public Class DataProc
             Exit Function
         End If
 
-        Dim XmlDocument As New Xml.XmlDocument
-        XmlDocument.LoadXml(sResponse)
-        GetData = XmlDocument
+        Dim xmlDoc As New Xml.XmlDocument
+        xmlDoc.LoadXml(sResponse)
+        GetData = xmlDoc
 
     End Function
 
@@ -35,7 +35,7 @@ Public Class DataProc
 
         Dim sUrl As String = sAddress & "job_index.asp?LG=" & Net.WebUtility.UrlEncode(sLogin) & "&PW=" & Net.WebUtility.UrlEncode(sPassword) & "&SessionID=" & Net.WebUtility.UrlEncode(sGUID)
 
-        Dim sKey As String
+        Dim sResponseText As String
         Try
 
             Dim objConnect As System.Net.HttpWebRequest
@@ -46,7 +46,7 @@ Public Class DataProc
             objData = objConnect.GetResponse
             objStrmReader = New System.IO.StreamReader(objData.GetResponseStream)
             Try
-                sKey = objStrmReader.ReadToEnd
+                sResponseText = objStrmReader.ReadToEnd
             Finally
                 objStrmReader.Close()
             End Try
@@ -55,10 +55,10 @@ Public Class DataProc
             objData = Nothing
 
         Catch ex As Exception
-            sKey = "Failed: " & ex.Message.ToString
+            sResponseText = "Failed: " & ex.Message.ToString
         End Try
 
-        Return sKey
+        Return sResponseText
 
     End Function
 

@@ -108,12 +108,12 @@ Partial Public Class Settings
         Me.Close()
     End Sub
 
-    Private Sub btnAddTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         btnApply.Enabled = True
 
         ' These fixed sample values are used only to build the preview label and are never saved.
-        Dim strStandardDictation As String = "SmithMD,John"
-        Dim strMedicalRecord As String = "JohnSmithMD"
+        Dim strDictatorLastFirst As String = "SmithMD,John"
+        Dim strDictatorFirstLast As String = "JohnSmithMD"
         Dim strJobname As String = "06-00658545"
         Dim strReferenceNum As String = "Jones_Fred"
 
@@ -122,71 +122,70 @@ Partial Public Class Settings
             Exit Sub
         End If
 
-        Dim lvi As New System.Windows.Forms.ListViewItem
-        lvi.Text = CStr(lbAvailable.SelectedItem)
+        Dim strChoice As String = CStr(lbAvailable.SelectedItem)
 
         ' Each field may appear only once in the naming order.
-        If lbCurrentOrder.Items.Contains(lvi.Text) Then
+        If lbCurrentOrder.Items.Contains(strChoice) Then
             MsgBox("The current list already contains this item.")
             Exit Sub
         Else
-            lbCurrentOrder.Items.Add(lvi.Text)
+            lbCurrentOrder.Items.Add(strChoice)
             lbCurrentOrder.Refresh()
         End If
 
         ' The preview joins each field's sample in list order with "_" and adds ".doc".
         If lbCurrentOrder.Items.Count > 1 Then
-            Dim StandardDictation As String
-            Dim ssOrder As String
+            Dim strFieldSample As String
+            Dim strExample As String
             Dim x As Integer = 0
 
             For Each item As String In lbCurrentOrder.Items
                 Select Case item
                     Case "Job Name"
-                        StandardDictation = strJobname
+                        strFieldSample = strJobname
                     Case "Reference"
-                        StandardDictation = strReferenceNum
+                        strFieldSample = strReferenceNum
                     Case "Dictator (FirstLast)"
-                        StandardDictation = strMedicalRecord
+                        strFieldSample = strDictatorFirstLast
                     Case "Dictator (Last,First)"
-                        StandardDictation = strStandardDictation
+                        strFieldSample = strDictatorLastFirst
                 End Select
 
                 ' x counts the fields, so no "_" goes in front of the first one.
                 If x <= 0 Then
-                    ssOrder = StandardDictation
+                    strExample = strFieldSample
                 Else
-                    ssOrder = ssOrder & "_" & StandardDictation
+                    strExample = strExample & "_" & strFieldSample
                 End If
 
                 x += 1
             Next
 
-            lblExample.Text = ssOrder & ".doc"
+            lblExample.Text = strExample & ".doc"
         Else
             ' Exactly one field is left here, because the list is never empty.
-            Dim StandardDictation As String
+            Dim strFieldSample As String
             Select Case CStr(lbCurrentOrder.Items(0))
                 Case "Job Name"
-                    StandardDictation = strJobname
+                    strFieldSample = strJobname
                 Case "Reference"
-                    StandardDictation = strReferenceNum
+                    strFieldSample = strReferenceNum
                 Case "Dictator (FirstLast)"
-                    StandardDictation = strMedicalRecord
+                    strFieldSample = strDictatorFirstLast
                 Case "Dictator (Last,First)"
-                    StandardDictation = strStandardDictation
+                    strFieldSample = strDictatorLastFirst
             End Select
 
             ' For example, "Job Name" alone gives "06-00658545.doc".
-            lblExample.Text = StandardDictation & ".doc"
+            lblExample.Text = strFieldSample & ".doc"
         End If
     End Sub
 
     Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
         btnApply.Enabled = True
 
-        Dim strStandardDictation As String = "SmithMD,John"
-        Dim strMedicalRecord As String = "JohnSmithMD"
+        Dim strDictatorLastFirst As String = "SmithMD,John"
+        Dim strDictatorFirstLast As String = "JohnSmithMD"
         Dim strJobname As String = "06-00658545"
         Dim strReferenceNum As String = "Jones_Fred"
 
@@ -207,46 +206,46 @@ Partial Public Class Settings
         lbCurrentOrder.Refresh()
 
         If lbCurrentOrder.Items.Count > 1 Then
-            Dim StandardDictation As String
-            Dim ssOrder As String
+            Dim strFieldSample As String
+            Dim strExample As String
             Dim x As Integer = 0
 
             For Each item As String In lbCurrentOrder.Items
                 Select Case item
                     Case "Job Name"
-                        StandardDictation = strJobname
+                        strFieldSample = strJobname
                     Case "Reference"
-                        StandardDictation = strReferenceNum
+                        strFieldSample = strReferenceNum
                     Case "Dictator (FirstLast)"
-                        StandardDictation = strMedicalRecord
+                        strFieldSample = strDictatorFirstLast
                     Case "Dictator (Last,First)"
-                        StandardDictation = strStandardDictation
+                        strFieldSample = strDictatorLastFirst
                 End Select
 
                 If x <= 0 Then
-                    ssOrder = StandardDictation
+                    strExample = strFieldSample
                 Else
-                    ssOrder = ssOrder & "_" & StandardDictation
+                    strExample = strExample & "_" & strFieldSample
                 End If
 
                 x += 1
             Next
 
-            lblExample.Text = ssOrder & ".doc"
+            lblExample.Text = strExample & ".doc"
         Else
-            Dim StandardDictation As String
+            Dim strFieldSample As String
             Select Case CStr(lbCurrentOrder.Items(0))
                 Case "Job Name"
-                    StandardDictation = strJobname
+                    strFieldSample = strJobname
                 Case "Reference"
-                    StandardDictation = strReferenceNum
+                    strFieldSample = strReferenceNum
                 Case "Dictator (FirstLast)"
-                    StandardDictation = strMedicalRecord
+                    strFieldSample = strDictatorFirstLast
                 Case "Dictator (Last,First)"
-                    StandardDictation = strStandardDictation
+                    strFieldSample = strDictatorLastFirst
             End Select
 
-            lblExample.Text = StandardDictation & ".doc"
+            lblExample.Text = strFieldSample & ".doc"
         End If
     End Sub
 
