@@ -9,8 +9,7 @@ Public Class DataProc
     Public Function GetData() As Xml.XmlDocument
 
         Dim objConfigProc As New MILENEX.Libraries.Configuration.ConfigProc
-        Dim objCurrentSettings As New MILENEX.Libraries.Configuration.CurrentSettings
-        objCurrentSettings = objConfigProc.GetSettings
+        Dim objCurrentSettings As MILENEX.Libraries.Configuration.CurrentSettings = objConfigProc.GetSettings
 
         Dim sResponse As String
         sResponse = GetResponse(objCurrentSettings)
@@ -55,7 +54,7 @@ Public Class DataProc
             objData = Nothing
 
         Catch ex As Exception
-            sResponseText = "Failed: " & ex.Message.ToString
+            sResponseText = "Failed: " & ex.Message
         End Try
 
         Return sResponseText

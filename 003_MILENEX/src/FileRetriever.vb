@@ -52,17 +52,10 @@ Partial Public Class FileRetriever
 
   Private Sub mnTechSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnTechSupport.Click
     Dim URL As String = "http://www.vendor-support.example"
-    Dim link As LinkLabel
     Dim psi As ProcessStartInfo
 
-    link = New LinkLabel
-    link.Visible = False
-    link.Links.Add(0, link.Text.Length, URL)
-    Me.Controls.Add(link)
-    ' The URL is read back from the hidden LinkLabel's link data, and Process.Start on a URL
-    ' opens it in the default browser.
-    psi = New ProcessStartInfo(link.Links.Item(0).LinkData.ToString())
-    link.Dispose()
+    ' Process.Start on a URL opens it in the default browser.
+    psi = New ProcessStartInfo(URL)
     Process.Start(psi)
   End Sub
 

@@ -21,9 +21,7 @@ Partial Public Class Settings
             lbCurrentOrder.Items.Clear()
             lbCurrentOrder.Items.Add("Job Name")
         Else
-            Dim current As New CurrentSettings
-
-            current = cp.GetSettings
+            Dim current As CurrentSettings = cp.GetSettings
 
             ' Setting these boxes fires their TextChanged handlers, which enable Apply, so OK
             ' saves after a load even when nothing was edited.

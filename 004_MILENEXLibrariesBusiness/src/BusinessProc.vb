@@ -22,8 +22,7 @@ Public Class BusinessProc
         lstview.Refresh()
         RaiseEvent StatusChange("Retrieving index ... ")
         dp = New DataProc
-        Dim xmldoc As New XmlDocument
-        xmldoc = dp.GetData
+        Dim xmldoc As XmlDocument = dp.GetData
         RaiseEvent StatusChange("Index recieved. Reading data ...")
         Dim xmlnodelist As XmlNodeList = xmldoc.SelectNodes("/jobs/file")
         Dim xmlnode As XmlNode
@@ -54,10 +53,8 @@ Public Class BusinessProc
     Public Sub RetrieveFiles(ByVal listvw As ListView)
         RaiseEvent StatusChange("Reacquiring job index ...")
         dp = New DataProc
-        Dim xmldoc As New XmlDocument
-        xmldoc = dp.GetData
+        Dim xmldoc As XmlDocument = dp.GetData
         cp = New ConfigProc
-        cs = New CurrentSettings
         cs = cp.GetSettings
 
         Try
@@ -68,7 +65,7 @@ Public Class BusinessProc
                 cf = New CurrentFile
                 cf.ReadAttributes(xmlnode)
                 RaiseEvent StatusChange("Downloading " & cf.JobName & " ...")
-                sLocalPath = DownloadFile(cf.Path, cs.DownloadDirectory, CType(cf.JobName, String))
+                sLocalPath = DownloadFile(cf.Path, cs.DownloadDirectory, cf.JobName)
 
                 If sLocalPath.StartsWith("Failed") Then
                     RaiseEvent StatusChange(sLocalPath & " ... moving on ...")
@@ -95,7 +92,7 @@ Public Class BusinessProc
                         If sLocalPath.StartsWith("Failed") Then
                             RaiseEvent StatusChange(sLocalPath & " ... moving on ...")
                         Else
-                            RaiseEvent StatusChange("Finished job " & CType(cf.JobName, String))
+                            RaiseEvent StatusChange("Finished job " & cf.JobName)
                         End If
                     End If
                 End If
@@ -103,7 +100,7 @@ Public Class BusinessProc
             RaiseEvent StatusChange("Finished.")
 
         Catch ex As Exception
-            RaiseEvent StatusChange(ex.Message.ToString)
+            RaiseEvent StatusChange(ex.Message)
 
         End Try
 
@@ -116,7 +113,6 @@ Public Class BusinessProc
         cp = New ConfigProc
         If cp.SettingsExist = True Then
 
-            cs = New CurrentSettings
             cs = cp.GetSettings
             Dim si As New ProcessStartInfo(cs.DownloadDirectory)
             System.Diagnostics.Process.Start(si)
@@ -132,7 +128,6 @@ Public Class BusinessProc
             Return bSettingsVerified
         End If
 
-        cs = New CurrentSettings
         cs = cp.GetSettings
 
         Dim settings As New ArrayList
@@ -183,7 +178,7 @@ Public Class BusinessProc
             End If
 
         Catch ex As Exception
-            Return "Failed: " & ex.Message.ToString
+            Return "Failed: " & ex.Message
 
         End Try
 
@@ -211,7 +206,7 @@ Public Class BusinessProc
             Return respText
 
         Catch ex As Exception
-            Return "Failed: " & ex.Message.ToString
+            Return "Failed: " & ex.Message
 
         End Try
 
@@ -266,7 +261,7 @@ Public Class BusinessProc
             Next
 
         Catch ex As Exception
-            Return "Failed: " & ex.Message.ToString
+            Return "Failed: " & ex.Message
 
         End Try
 

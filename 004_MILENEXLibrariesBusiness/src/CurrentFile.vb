@@ -58,7 +58,7 @@ Public Class CurrentFile
 
     ''' <summary>
     ''' Properties are typed Object but always hold a String or Nothing; callers rely on implicit
-    ''' conversion or CType to use them as strings.
+    ''' conversion to use them as strings.
     ''' </summary>
     ReadOnly Property JobId() As Object
         Get
